@@ -56,6 +56,6 @@ Public Class Form1
 
     Private Sub ErrMsgBox(ByRef ex As Exception)
         If ex Is Nothing Then Exit Sub
-        MsgBox(ex.Source + Chr(13) + Chr(10) + ex.Message, MsgBoxStyle.Critical)
+        MsgBox(ex.Source + vbCrLf + ex.Message, MsgBoxStyle.Critical)
     End Sub
 End Class
